@@ -1,0 +1,66 @@
+Imports System.Text.RegularExpressions
+
+Public Class FormSetting
+
+    Private Sub BtnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStart.Click
+        If TextIP.Text.Trim = "" Then
+            MessageBox.Show("请输入IP地址", "提示")
+            Exit Sub
+        End If
+        If TextPort.Text.Trim = "" Then
+            MessageBox.Show("请输入端口", "提示")
+            Exit Sub
+        End If
+        If Regex.IsMatch(TextIP.Text.Trim, "^\d{1,3}\.\d{1,3}\.\d{1,3}\.\d{1,3}$") = False Then
+            MessageBox.Show("请输入有效IP地址", "提示")
+            Exit Sub
+        End If
+        ' Accepts any integer text with no range check: "4001", "0" and "-5" pass, "080" and "+5"
+        ' fail.
+        If Regex.IsMatch(TextPort.Text.Trim, "(^[1-9][0-9]*$)|(^0$)|(^\-[1-9][0-9]*$)") = False Then
+            MessageBox.Show("请输入整数", "提示")
+            Exit Sub
+        End If
+
+        ' One handle serves both files because each is closed before the next opens.
+        Dim CFGPort As Integer = FreeFile()
+
+        ' Output mode replaces the file; the IP must stay on line one and the port on line two,
+        ' the order Load reads back.
+        FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Output)
+        PrintLine(CFGPort, TextIP.Text.Trim)
+        PrintLine(CFGPort, TextPort.Text.Trim)
+        FileClose(CFGPort)
+
+        FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Output)
+        PrintLine(CFGPort, TextID.Text.Trim)
+        FileClose(CFGPort)
+
+        MessageBox.Show("保存成功", "提示")
+
+        Me.Close()
+    End Sub
+
+    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub FormSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim CFGPort As Integer = FreeFile()
+        If IO.File.Exists(My.Application.Info.DirectoryPath & "\IP.txt") = True Then
+            FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Input)
+            TextIP.Text = LineInput(CFGPort).Trim
+            TextPort.Text = LineInput(CFGPort).Trim
+            FileClose(CFGPort)
+        Else
+            ' Without IP.txt only the port gets a default; the IP box stays empty.
+            TextPort.Text = "4001"
+        End If
+
+        If IO.File.Exists(My.Application.Info.DirectoryPath & "\NetID.txt") = True Then
+            FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Input)
+            TextID.Text = LineInput(CFGPort).Trim
+            FileClose(CFGPort)
+        End If
+    End Sub
+End Class
