@@ -64,7 +64,12 @@ Public Class FormSettingTests
     End Sub
 
     <Fact>
-    Public Sub Load_ShowsTheSavedValues()
+    Public Sub Load_ShowsTheSavedValuesOrPort4001WithoutIPFile()
+        Using Form As New FormSetting
+            Form.Show()
+            Assert.Equal("", Form.TextIP.Text)
+            Assert.Equal("4001", Form.TextPort.Text)
+        End Using
         File.WriteAllLines(IPFile, {"192.168.1.20", "5000"})
         File.WriteAllLines(IDFile, {"NET-7"})
         Using Form As New FormSetting
@@ -72,15 +77,6 @@ Public Class FormSettingTests
             Assert.Equal("192.168.1.20", Form.TextIP.Text)
             Assert.Equal("5000", Form.TextPort.Text)
             Assert.Equal("NET-7", Form.TextID.Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Load_WithoutIPFile_ShowsPort4001AndNoIP()
-        Using Form As New FormSetting
-            Form.Show()
-            Assert.Equal("", Form.TextIP.Text)
-            Assert.Equal("4001", Form.TextPort.Text)
         End Using
     End Sub
 
