@@ -15,10 +15,14 @@ Public Class FormSetting
             MessageBox.Show("请输入有效IP地址", "提示")
             Exit Sub
         End If
-        ' Accepts any integer text with no range check: "4001", "0" and "-5" pass, "080" and "+5"
-        ' fail.
+        ' Accepts any integer text: "4001", "0" and "-5" pass, "080" and "+5" fail; the range is
+        ' checked next.
         If Regex.IsMatch(TextPort.Text.Trim, "(^[1-9][0-9]*$)|(^0$)|(^\-[1-9][0-9]*$)") = False Then
             MessageBox.Show("请输入整数", "提示")
+            Exit Sub
+        End If
+        If Val(TextPort.Text.Trim) < 1 Or Val(TextPort.Text.Trim) > 65535 Then
+            MessageBox.Show("请输入有效端口", "提示")
             Exit Sub
         End If
 
