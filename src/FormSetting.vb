@@ -27,18 +27,18 @@ Public Class FormSetting
         End If
 
         ' One handle serves both files because each is closed before the next opens.
-        Dim CFGPort As Integer = FreeFile()
+        Dim FileNumber As Integer = FreeFile()
 
         ' Output mode replaces the file; the IP must stay on line one and the port on line two,
         ' the order Load reads back.
-        FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Output)
-        PrintLine(CFGPort, TextIP.Text.Trim)
-        PrintLine(CFGPort, TextPort.Text.Trim)
-        FileClose(CFGPort)
+        FileOpen(FileNumber, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Output)
+        PrintLine(FileNumber, TextIP.Text.Trim)
+        PrintLine(FileNumber, TextPort.Text.Trim)
+        FileClose(FileNumber)
 
-        FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Output)
-        PrintLine(CFGPort, TextID.Text.Trim)
-        FileClose(CFGPort)
+        FileOpen(FileNumber, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Output)
+        PrintLine(FileNumber, TextID.Text.Trim)
+        FileClose(FileNumber)
 
         MessageBox.Show("保存成功", "提示")
 
@@ -50,21 +50,21 @@ Public Class FormSetting
     End Sub
 
     Private Sub FormSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim CFGPort As Integer = FreeFile()
+        Dim FileNumber As Integer = FreeFile()
         If IO.File.Exists(My.Application.Info.DirectoryPath & "\IP.txt") = True Then
-            FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Input)
-            TextIP.Text = LineInput(CFGPort).Trim
-            TextPort.Text = LineInput(CFGPort).Trim
-            FileClose(CFGPort)
+            FileOpen(FileNumber, My.Application.Info.DirectoryPath & "\IP.txt", OpenMode.Input)
+            TextIP.Text = LineInput(FileNumber).Trim
+            TextPort.Text = LineInput(FileNumber).Trim
+            FileClose(FileNumber)
         Else
             ' Without IP.txt only the port gets a default; the IP box stays empty.
             TextPort.Text = "4001"
         End If
 
         If IO.File.Exists(My.Application.Info.DirectoryPath & "\NetID.txt") = True Then
-            FileOpen(CFGPort, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Input)
-            TextID.Text = LineInput(CFGPort).Trim
-            FileClose(CFGPort)
+            FileOpen(FileNumber, My.Application.Info.DirectoryPath & "\NetID.txt", OpenMode.Input)
+            TextID.Text = LineInput(FileNumber).Trim
+            FileClose(FileNumber)
         End If
     End Sub
 End Class
