@@ -21,7 +21,7 @@ Public Class FormSetting
             MessageBox.Show("请输入整数", "提示")
             Exit Sub
         End If
-        If Val(TextPort.Text.Trim) < 1 Or Val(TextPort.Text.Trim) > 65535 Then
+        If Val(TextPort.Text.Trim) < 1 Or Val(TextPort.Text.Trim) > Net.IPEndPoint.MaxPort Then
             MessageBox.Show("请输入有效端口", "提示")
             Exit Sub
         End If
